@@ -70,10 +70,11 @@ Public Class frmPedidos
         cmbClientes.DisplayMember = "Apellidos"
         cmbClientes.ValueMember = "IdCliente"
         cmbClientes.DataBindings.Add(New Binding("SelectedValue", bs, "IdCliente", True))
-
+        ' Subscribed after the bindings, so that it runs once they show the new order.
+        AddHandler bs.CurrencyManager.PositionChanged, AddressOf bs_PositionChanged
     End Sub
 
-    Private Sub bs_PositionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles bs.PositionChanged
+    Private Sub bs_PositionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         'Cuando la posición cambie, actualizamos el texto.
         lblPosición.Text = String.Format("Pedido {0} de {1}", bs.Position + 1, bs.Count)
         ' When the price is not numeric both values become 0, so CDbl below does not throw.
