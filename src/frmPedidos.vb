@@ -43,6 +43,10 @@ Public Class frmPedidos
         ds.Tables("Pedidos").PrimaryKey = claves
         claves(0) = ds.Tables("Clientes").Columns("IdCliente")
         ds.Tables("Clientes").PrimaryKey = claves
+        ' A new order must not be null where the quantity, date and paid controls are bound.
+        ds.Tables("Pedidos").Columns("Cantidad").DefaultValue = 1
+        ds.Tables("Pedidos").Columns("Fecha").DefaultValue = Date.Today
+        ds.Tables("Pedidos").Columns("Pagado").DefaultValue = False
         ' Creating the builder generates the insert, update and delete commands for daPedidos;
         ' without it daPedidos.Update fails on any change. Only Pedidos gets one, so Clientes and
         ' Productos are never written back.
@@ -119,6 +123,7 @@ Public Class frmPedidos
     End Sub
 
     Private Sub btnActualizar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnActualizar.Click
+        ValidateChildren(ValidationConstraints.None)
         bs.EndEdit()
         If ds.GetChanges IsNot Nothing Then
             Try
@@ -157,6 +162,7 @@ Public Class frmPedidos
         'Creamos un nuevo pedido
         PosiciónActual = bs.Position
         bs.AddNew()
+        bs.Position = bs.Count - 1
         ' Takes the id from the last row of the table, not the highest one: a last IdPedido of 17
         ' gives 18. At least one loaded order is needed.
         txtIdPedido.Text = ds.Tables("Pedidos").Rows(ds.Tables("Pedidos").Rows.Count - 1)("IdPedido") + 1
@@ -182,6 +188,8 @@ Public Class frmPedidos
         btnCancelar.Visible = False
         btnAceptar.Visible = False
         bs.Position = PosiciónActual
+        ' The position may not change, and then no PositionChanged updates the label and total.
+        bs_PositionChanged(bs, EventArgs.Empty)
 
     End Sub
 
