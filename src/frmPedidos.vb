@@ -130,10 +130,12 @@ Public Class frmPedidos
                 daPedidos.Update(ds, "Pedidos")
                 ' Marks as unchanged whatever the adapter did not write.
                 ds.AcceptChanges()
+                bs.ResetBindings(False)
             Catch ex As Exception
                 MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ' Discards every pending change in Pedidos, not only the row that failed.
                 ds.Tables("Pedidos").RejectChanges()
+                bs.ResetBindings(False)
             End Try
         End If
     End Sub
@@ -144,6 +146,7 @@ Public Class frmPedidos
             If MessageBox.Show("¿Desea borrar el pedido actual?", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
                 ' Only marks the row deleted; the database keeps it until Actualizar runs.
                 bs.RemoveCurrent()
+                bs_PositionChanged(bs, EventArgs.Empty)
             End If
 
         End If

@@ -72,7 +72,7 @@ Module Tests
             Respuestas.Enqueue(respuesta)
         Next
         Control(nombre).Focus()
-        Control(nombre).PerformClick()
+        CType(Control(nombre), Button).PerformClick()
         Application.DoEvents()
     End Sub
 
@@ -194,7 +194,7 @@ Module Tests
         Igual(String.Join("|", 2L, 3L, 2L, 3D, 5L, #12/24/2026#, False), Pedidos("IdPedido = 2").Trim, "saved order")
         Igual(antes, Pedidos("IdPedido <> 2"), "the other orders")
         Igual("Sánchez Gil", Control("cmbClientes").Text, "client shown")
-        Muestra("2", "Pedido 2 de 3", 12.5)
+        Muestra("2", "Pedido 2 de 3", 15)
     End Sub
 
     Private Sub GuardadoFallido()
