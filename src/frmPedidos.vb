@@ -76,6 +76,7 @@ Public Class frmPedidos
         cmbClientes.DataBindings.Add(New Binding("SelectedValue", bs, "IdCliente", True))
         ' Subscribed after the bindings, so that it runs once they show the new order.
         AddHandler bs.CurrencyManager.PositionChanged, AddressOf bs_PositionChanged
+
     End Sub
 
     Private Sub bs_PositionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
