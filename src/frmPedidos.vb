@@ -157,7 +157,7 @@ Public Class frmPedidos
         'Entramos en modo edición. Comenzamos inhabitando los botones que nos interesa
         btnBorrar.Enabled = False
         btnSalir.Enabled = False
-        btnNuevo.Enabled = True
+        btnNuevo.Enabled = False
         btnActualizar.Enabled = True
         PanelNavegación.Enabled = False
         'Y sacamos los botones de aceptar y cancelar
@@ -167,9 +167,9 @@ Public Class frmPedidos
         PosiciónActual = bs.Position
         bs.AddNew()
         bs.Position = bs.Count - 1
-        ' Takes the id from the last row of the table, not the highest one: a last IdPedido of 17
-        ' gives 18. At least one loaded order is needed.
-        txtIdPedido.Text = ds.Tables("Pedidos").Rows(ds.Tables("Pedidos").Rows.Count - 1)("IdPedido") + 1
+        ' Takes the highest id of the orders not deleted, plus one; 1 when there are none.
+        Dim ÚltimoId As Object = ds.Tables("Pedidos").Compute("Max(IdPedido)", "")
+        txtIdPedido.Text = If(IsDBNull(ÚltimoId), 0, ÚltimoId) + 1
         dtpFecha.Value = Date.Now
         nudCantidad.Value = 1
         chkPagado.Checked = False

@@ -166,6 +166,17 @@ Module Tests
         Pulsar("btnActualizar")
         Igual(String.Join("|", 4L, 1L, 1L, 7D, 1L, Today.ToString("yyyy-MM-dd"), False), String.Join("|", Sql("SELECT IdPedido, IdCliente, Producto, Precio, Cantidad, date(Fecha) AS Fecha, Pagado FROM Pedidos WHERE IdPedido = 4").Rows(0).ItemArray), "new order")
         Igual(antes, Pedidos("IdPedido < 4"), "the other orders")
+        ' Nuevo after deleting the last order, before saving, takes the highest remaining id.
+        Pulsar("btnÚltimo")
+        Pulsar("btnBorrar", DialogResult.Yes)
+        Pulsar("btnNuevo")
+        Igual("4", Control("txtIdPedido").Text, "new id after deleting the last")
+        Control("txtPrecio").Focus()
+        Control("txtPrecio").Text = "6"
+        Pulsar("btnAceptar")
+        Pulsar("btnActualizar")
+        Igual(6D, Sql("SELECT Precio FROM Pedidos WHERE IdPedido = 4").Rows(0)(0), "price of the order that replaced it")
+        Igual(antes, Pedidos("IdPedido < 4"), "the other orders")
     End Sub
 
     Private Sub NuevoCancelado()
