@@ -37,7 +37,6 @@ Public Class frmPedidos
         daProductos.Fill(ds, "Productos")
         'generamos las ordenes sql que necesitamos
         Dim claves(0) As DataColumn
-        claves(0) = New DataColumn
         claves(0) = ds.Tables("Pedidos").Columns("IdPedido")
         ' With IdPedido as key, adding an order whose id already exists raises a constraint error.
         ds.Tables("Pedidos").PrimaryKey = claves
