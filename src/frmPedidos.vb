@@ -88,7 +88,7 @@ Public Class frmPedidos
         End If
         ' The currency format follows the current culture: 2.5 by 4 shows 10 as money. The total
         ' is only recomputed on a position change, not while editing.
-        txtTotal.Text = String.Format("{0:C}", (CDbl(txtPrecio.Text) * Convert.ToDouble(nudCantidad.Value)))
+        txtTotal.Text = String.Format("{0:C}", CDbl(txtPrecio.Text) * nudCantidad.Value)
     End Sub
 
     Private Sub btnSiguiente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSiguiente.Click
